@@ -7,7 +7,7 @@ Public Class Analyse
     Dim colorHash As New Hashtable
 
     Private Sub Analyse_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-
+        WBild1.Text = INI.ReadIni("Files", "WBild1")
     End Sub
 
     Private Sub B_Start_Click(sender As Object, e As EventArgs) Handles B_Start.Click
