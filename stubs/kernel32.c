@@ -139,17 +139,17 @@ int WritePrivateProfileString(const char *section, const char *key, const char *
         free_lines(lines, count);
         return 0;
     }
+    if (replace_at >= 0)
+        insert_at = replace_at;
     for (i = 0; i < count; i++) {
-        if (i == insert_at && replace_at < 0)
+        if (i == insert_at)
             fprintf(f, "%s=%s\n", key, value);
-        if (i == replace_at)
-            fprintf(f, "%s=%s\n", key, value);
-        else
+        if (i != replace_at)
             fprintf(f, "%s\n", lines[i]);
     }
     if (insert_at < 0)
         fprintf(f, "[%s]\n", section);
-    if (replace_at < 0 && (insert_at < 0 || insert_at == count))
+    if (insert_at < 0 || insert_at == count)
         fprintf(f, "%s=%s\n", key, value);
     free_lines(lines, count);
     return fclose(f) == 0;

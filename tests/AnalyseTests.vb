@@ -70,7 +70,6 @@ Public Class AnalyseTests
         Assert.Equal({"Picture Size not in Range (300 - 500 Pixel)"}, messages)
         Assert.Equal("200", form.Psize_txt.Text)
         Assert.Equal(300, GlobalVar.Picsize)
-        GlobalVar.Picsize = 500
     End Sub
 
     <Fact>
@@ -117,6 +116,5 @@ Public Class AnalyseTests
                     Return value
                 End Function)
         Assert.Equal({"5", "9"}, proposed)
-        GlobalVar.Picsize = 500
     End Sub
 End Class

@@ -53,6 +53,7 @@ Public MustInherit Class InProgramFolder
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        GlobalVar.Picsize = 500 ' its start value
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             f.Dispose()
         Next
