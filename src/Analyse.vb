@@ -240,9 +240,9 @@ Public Class Analyse
 
         If openFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 
-            If InStr(openFileDialog1.FileName(), Application.StartupPath) = 1 Then
-                INI.WriteIni("Files", "WBild1", System.IO.Path.GetFileName(openFileDialog1.FileName()))
-                WBild1.Text = System.IO.Path.GetFileName(openFileDialog1.FileName())
+            If InStr(openFileDialog1.FileName(), Application.StartupPath & System.IO.Path.DirectorySeparatorChar) = 1 Then
+                INI.WriteIni("Files", "WBild1", Mid(openFileDialog1.FileName(), Len(Application.StartupPath) + 2))
+                WBild1.Text = Mid(openFileDialog1.FileName(), Len(Application.StartupPath) + 2)
             Else
                 INI.WriteIni("Files", "WBild1", openFileDialog1.FileName())
                 WBild1.Text = openFileDialog1.FileName()

@@ -21,8 +21,10 @@ Public Class AnalyseTests
     <Fact>
     Public Sub BrowseWritesTheChosenNameIntoTheFieldAndTheIni()
         Dim inFolder = Picture(Prefix & "browse.png", 300, 300, Color.Red)
+        Dim inSubfolder = Picture(Path.Combine(Directory.CreateDirectory(Prefix & "dir").Name, "browse.png"), 300, 300, Color.Red)
         Dim elsewhere = Picture(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Prefix & "browse.png"), 300, 300, Color.Red)
-        For Each chosen In {Path.GetFullPath(inFolder), elsewhere}
+        For Each expected In {inFolder, inSubfolder, elsewhere}
+            Dim chosen = Path.GetFullPath(expected)
             Dim form As New Analyse
             form.Show()
             Answering(Sub() form.FBW1.PerformClick(),
@@ -30,11 +32,11 @@ Public Class AnalyseTests
                           dialog.Controls.OfType(Of ComboBox).First(Function(c) c.GetType Is GetType(ComboBox) AndAlso c.Text = "").Text = chosen
                           Click(dialog, "Open")
                       End Sub)
-            Dim expected = If(chosen = elsewhere, elsewhere, inFolder)
             Assert.Equal(expected, form.WBild1.Text)
             Assert.Equal(expected, INI.ReadIni("Files", "WBild1"))
         Next
         File.Delete(elsewhere)
+        Directory.Delete(Prefix & "dir", True)
     End Sub
 
     <Fact>
