@@ -35,8 +35,6 @@ Public Class Analyse
         j = 10
         Txt = wFile & ".txt"
 
-        Dim objWriter As IO.StreamWriter
-        objWriter = My.Computer.FileSystem.OpenTextFileWriter(Txt, False)
         Dim myBrushRed As New SolidBrush(Color.Red)
         Dim myBrushBlue As New SolidBrush(Color.Blue)
         Dim myPen As New Pen(myBrushBlue)
@@ -88,7 +86,7 @@ Public Class Analyse
                         gr2.DrawEllipse(myPen3, i, y, 1, 1)
                         bmpFirst.SetPixel(i, y, pc)
                         arr(i, y) = colorHash(GlobalVar.Color_cut(pc.Name)).ToString
-                        If y > 1 Then
+                        If y > 0 Then
                             myPen3.Color = py
                             gr2.DrawEllipse(myPen3, i, y - 1, 1, 1)
                             ' The previous colour is written one pixel before the change, which is
@@ -106,10 +104,9 @@ Public Class Analyse
                         bmpFirst.SetPixel(i, y, pc)
                         arr(i, y) = colorHash(GlobalVar.Color_cut(pc.Name)).ToString
                     End If
-                    ' Edge cells every 5 pixels are kept so the outline is written; the far edges
-                    ' come from the preview box size, not Picsize.
-                    If (i = 0 And y Mod 5 = 0) Or (i = W_Bild.Width - 1 And y Mod 5 = 0) _
-                       Or (i Mod 5 = 0 And y = 0) Or (i Mod 5 = 0 And y = W_Bild.Height - 1) Then
+                    ' Edge cells every 5 pixels are kept so the outline is written.
+                    If (i = 0 And y Mod 5 = 0) Or (i = GlobalVar.Picsize - 1 And y Mod 5 = 0) _
+                       Or (i Mod 5 = 0 And y = 0) Or (i Mod 5 = 0 And y = GlobalVar.Picsize - 1) Then
                         arr(i, y) = colorHash(GlobalVar.Color_cut(pc.Name)).ToString
                     End If
                     py = pc
@@ -135,7 +132,7 @@ Public Class Analyse
                         gr2.DrawEllipse(myPen3, i, y, 1, 1)
                         bmpFirst.SetPixel(i, y, pc)
                         arr(i, y) = colorHash(GlobalVar.Color_cut(pc.Name)).ToString
-                        If i > 1 Then
+                        If i > 0 Then
                             myPen3.Color = py
                             gr2.DrawEllipse(myPen3, i - 1, y, 1, 1)
                             bmpFirst.SetPixel(i - 1, y, py)
@@ -156,6 +153,13 @@ Public Class Analyse
         Finally
 
             If Not bmp Is Nothing Then DirectCast(bmp, IDisposable).Dispose()
+            gr.Dispose()
+            gr2.Dispose()
+            myPen.Dispose()
+            myPen2.Dispose()
+            myPen3.Dispose()
+            myBrushRed.Dispose()
+            myBrushBlue.Dispose()
 
         End Try
 
@@ -188,6 +192,8 @@ Public Class Analyse
             Next
         Next
         MsgBox("Analyse abgeschlossen")
+        Dim objWriter As IO.StreamWriter
+        objWriter = My.Computer.FileSystem.OpenTextFileWriter(Txt, False)
         For y = 0 To GlobalVar.Picsize
             For x = 0 To GlobalVar.Picsize
                 If Not (arr(y, x) = "") Then
@@ -201,7 +207,9 @@ Public Class Analyse
     End Sub
     Public Sub p_load()
         Dim Psize As Integer
+        Dim oldImage As System.Drawing.Image = W_Bild.Image
         W_Bild.Image = System.Drawing.Image.FromFile(wFile)
+        If Not oldImage Is Nothing Then oldImage.Dispose()
         W_Bild.Refresh()
         Psize = W_Bild.Image.Width
         Psize_txt.Text = Val(Psize)
