@@ -17,13 +17,13 @@ Public Class Analyse
         Dim x As Integer
         Dim y As Integer
         Dim bmpFirst As New Bitmap(GlobalVar.Picsize, GlobalVar.Picsize)
-        Dim witdh As Integer
-        Dim height As Integer
+        Dim circleLeft As Integer
+        Dim circleTop As Integer
         Dim offset As Integer
         Dim IncrimentX As Integer
         Dim IncrimentY As Integer
         Dim Value As String
-        Dim Txt As String
+        Dim txtFile As String
         ProgressBar1.Minimum = 0
         ProgressBar1.Maximum = GlobalVar.Picsize
 
@@ -31,9 +31,9 @@ Public Class Analyse
         Dim gr2 As System.Drawing.Graphics
         gr = W_Bild.CreateGraphics
         gr2 = A_Bild.CreateGraphics
-        Dim j As Integer
-        j = 10
-        Txt = wFile & ".txt"
+        Dim circleSize As Integer
+        circleSize = 10
+        txtFile = wFile & ".txt"
 
         Dim myBrushRed As New SolidBrush(Color.Red)
         Dim myBrushBlue As New SolidBrush(Color.Blue)
@@ -49,17 +49,17 @@ Public Class Analyse
         Try
 
             ' Seeding with pixel (1,1) makes the first sample count as a change only if it
-            ' differs. py is not reset between columns, so a column's first sample is compared
-            ' with the previous column's last.
-            Dim pc As Color = bmp.GetPixel(1, 1)
-            Dim py As Color = pc
+            ' differs. previousColor is not reset between columns, so a column's first sample
+            ' is compared with the previous column's last.
+            Dim pixelColor As Color = bmp.GetPixel(1, 1)
+            Dim previousColor As Color = pixelColor
 
             ' Step must be positive; a For with Step 0 never ends.
             For i = 0 To GlobalVar.Picsize - 1 Step Val(TXT_Step.Text)
 
                 For y = 0 To GlobalVar.Picsize - 1 Step Val(TXT_Step.Text)
-                    pc = bmp.GetPixel(i, y)
-                    TXT_Color.Text = GlobalVar.Color_cut(pc.Name)
+                    pixelColor = bmp.GetPixel(i, y)
+                    TXT_Color.Text = GlobalVar.Color_cut(pixelColor.Name)
                     If colorHash.ContainsKey(TXT_Color.Text) Then
                         TXT_Wert.Text = Str(colorHash(TXT_Color.Text).ToString)
                     Else
@@ -67,10 +67,10 @@ Public Class Analyse
                         TXT_Y_Pos.Text = Str(y)
                         ' Centres the 10-pixel circle on the sample: at i = 100 it spans 95 to
                         ' 105.
-                        witdh = i - ((j / 2))
-                        height = y - ((j / 2))
-                        gr.DrawEllipse(myPen, witdh, height, j, j)
-                        gr.DrawEllipse(myPen2, witdh + 1, height + 1, j - 2, j - 2)
+                        circleLeft = i - ((circleSize / 2))
+                        circleTop = y - ((circleSize / 2))
+                        gr.DrawEllipse(myPen, circleLeft, circleTop, circleSize, circleSize)
+                        gr.DrawEllipse(myPen2, circleLeft + 1, circleTop + 1, circleSize - 2, circleSize - 2)
                         Value = "0"
                         If Not (BINI.ReadIni(iniFile, "Colors", TXT_Color.Text) = "") Then Value = BINI.ReadIni(iniFile, "Colors", TXT_Color.Text)
                         ' Cancel returns an empty string, which Val turns into 0. The answer goes
@@ -81,66 +81,66 @@ Public Class Analyse
                         ' the new colour only while the prompt is open.
                         W_Bild.Refresh()
                     End If
-                    If (Not pc = py) Then
-                        myPen3.Color = pc
+                    If (Not pixelColor = previousColor) Then
+                        myPen3.Color = pixelColor
                         gr2.DrawEllipse(myPen3, i, y, 1, 1)
-                        bmpFirst.SetPixel(i, y, pc)
-                        arr(i, y) = colorHash(GlobalVar.Color_cut(pc.Name)).ToString
+                        bmpFirst.SetPixel(i, y, pixelColor)
+                        arr(i, y) = colorHash(GlobalVar.Color_cut(pixelColor.Name)).ToString
                         If y > 0 Then
-                            myPen3.Color = py
+                            myPen3.Color = previousColor
                             gr2.DrawEllipse(myPen3, i, y - 1, 1, 1)
                             ' The previous colour is written one pixel before the change, which is
                             ' the sampled pixel only when Step is 1.
-                            bmpFirst.SetPixel(i, y - 1, py)
-                            arr(i, y - 1) = colorHash(GlobalVar.Color_cut(py.Name)).ToString
+                            bmpFirst.SetPixel(i, y - 1, previousColor)
+                            arr(i, y - 1) = colorHash(GlobalVar.Color_cut(previousColor.Name)).ToString
                         End If
                     End If
                     ' Grid samples are kept whatever their colour. Both coordinates must be
                     ' multiples of DB-Step and lie on the Step grid, so Step 4 with DB-Step 10
                     ' keeps every 20th pixel.
                     If i Mod Val(DBStep1_TXT.Text) = 0 And y Mod (Val(DBStep1_TXT.Text)) = 0 Then
-                        myPen3.Color = pc
+                        myPen3.Color = pixelColor
                         gr2.DrawEllipse(myPen3, i, y, 1, 1)
-                        bmpFirst.SetPixel(i, y, pc)
-                        arr(i, y) = colorHash(GlobalVar.Color_cut(pc.Name)).ToString
+                        bmpFirst.SetPixel(i, y, pixelColor)
+                        arr(i, y) = colorHash(GlobalVar.Color_cut(pixelColor.Name)).ToString
                     End If
                     ' Edge cells every 5 pixels are kept so the outline is written.
                     If (i = 0 And y Mod 5 = 0) Or (i = GlobalVar.Picsize - 1 And y Mod 5 = 0) _
                        Or (i Mod 5 = 0 And y = 0) Or (i Mod 5 = 0 And y = GlobalVar.Picsize - 1) Then
-                        arr(i, y) = colorHash(GlobalVar.Color_cut(pc.Name)).ToString
+                        arr(i, y) = colorHash(GlobalVar.Color_cut(pixelColor.Name)).ToString
                     End If
-                    py = pc
+                    previousColor = pixelColor
                 Next
                 ProgressBar1.Value = (i)
                 Application.DoEvents()
 
             Next
-            pc = bmp.GetPixel(1, 1)
-            py = pc
+            pixelColor = bmp.GetPixel(1, 1)
+            previousColor = pixelColor
 
             For y = 0 To GlobalVar.Picsize - 1 Step Val(TXT_Step.Text)
 
                 For i = 0 To GlobalVar.Picsize - 1 Step Val(TXT_Step.Text)
 
-                    pc = bmp.GetPixel(i, y)
-                    TXT_Color.Text = GlobalVar.Color_cut(pc.Name)
+                    pixelColor = bmp.GetPixel(i, y)
+                    TXT_Color.Text = GlobalVar.Color_cut(pixelColor.Name)
 
                     ' This pass runs along rows and asks for nothing: the first pass used the same
                     ' grid, so every colour seen here is already in colorHash.
-                    If Not pc = py Then
-                        myPen3.Color = pc
+                    If Not pixelColor = previousColor Then
+                        myPen3.Color = pixelColor
                         gr2.DrawEllipse(myPen3, i, y, 1, 1)
-                        bmpFirst.SetPixel(i, y, pc)
-                        arr(i, y) = colorHash(GlobalVar.Color_cut(pc.Name)).ToString
+                        bmpFirst.SetPixel(i, y, pixelColor)
+                        arr(i, y) = colorHash(GlobalVar.Color_cut(pixelColor.Name)).ToString
                         If i > 0 Then
-                            myPen3.Color = py
+                            myPen3.Color = previousColor
                             gr2.DrawEllipse(myPen3, i - 1, y, 1, 1)
-                            bmpFirst.SetPixel(i - 1, y, py)
-                            arr(i - 1, y) = colorHash(GlobalVar.Color_cut(py.Name)).ToString
+                            bmpFirst.SetPixel(i - 1, y, previousColor)
+                            arr(i - 1, y) = colorHash(GlobalVar.Color_cut(previousColor.Name)).ToString
                         End If
                     End If
 
-                    py = pc
+                    previousColor = pixelColor
 
                 Next
                 ProgressBar1.Value = (y)
@@ -193,7 +193,7 @@ Public Class Analyse
         Next
         MsgBox("Analyse abgeschlossen")
         Dim objWriter As IO.StreamWriter
-        objWriter = My.Computer.FileSystem.OpenTextFileWriter(Txt, False)
+        objWriter = My.Computer.FileSystem.OpenTextFileWriter(txtFile, False)
         For y = 0 To GlobalVar.Picsize
             For x = 0 To GlobalVar.Picsize
                 If Not (arr(y, x) = "") Then
