@@ -19,9 +19,6 @@ Public Class Analyse
         Dim bmpFirst As New Bitmap(GlobalVar.Picsize, GlobalVar.Picsize)
         Dim circleLeft As Integer
         Dim circleTop As Integer
-        Dim offset As Integer
-        Dim IncrimentX As Integer
-        Dim IncrimentY As Integer
         Dim Value As String
         Dim txtFile As String
         ProgressBar1.Minimum = 0
@@ -152,7 +149,7 @@ Public Class Analyse
 
         Finally
 
-            If Not bmp Is Nothing Then DirectCast(bmp, IDisposable).Dispose()
+            If Not bmp Is Nothing Then bmp.Dispose()
             gr.Dispose()
             gr2.Dispose()
             myPen.Dispose()
@@ -199,7 +196,7 @@ Public Class Analyse
                 If Not (arr(y, x) = "") Then
                     ' Each line is "column;row;value". Unset cells are Nothing, which VB compares
                     ' equal to "", so they are skipped.
-                    objWriter.WriteLine(String.Format("{0}", y) & ";" & String.Format("{0}", x) & ";" & String.Format("{0}", arr(y, x)))
+                    objWriter.WriteLine(y & ";" & x & ";" & arr(y, x))
                 End If
             Next
         Next
@@ -212,7 +209,7 @@ Public Class Analyse
         If Not oldImage Is Nothing Then oldImage.Dispose()
         W_Bild.Refresh()
         Psize = W_Bild.Image.Width
-        Psize_txt.Text = Val(Psize)
+        Psize_txt.Text = Psize
         ' Only the width is checked. When it is out of range, Picsize keeps its previous value.
         If Psize >= GlobalVar.MinPicsize And Psize <= GlobalVar.MaxPicsize Then
 
