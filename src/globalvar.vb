@@ -11,8 +11,8 @@ Module GlobalVar
     ''' </summary>
     Public iniFile As String = Application.StartupPath & "\selvania.ini"
     '' Arrays of circle-points
-    Public circle_x(56) As Integer
-    Public circle_y(56) As Integer
+    Public circle_x(Messpunkte) As Integer
+    Public circle_y(Messpunkte) As Integer
     '' factor of circle points
     Public drawfactor As Single = 0.04
     Public Picsize As Integer = 500  ' 500x500 pixel image size
